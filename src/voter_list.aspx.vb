@@ -36,6 +36,7 @@ Partial Public Class voter_list
             Dim c_id As Integer
 
             query(1) = "SELECT voter_master.voter_user_name, voter_master.voter_name, vote_master.dt_created, vote_master.c_id, vote_master.vote_id FROM vote_master INNER JOIN voter_master ON vote_master.voter_id = voter_master.voter_id Where vote_master.c_id ={0}"
+            query(2) = "SELECT c_name FROM candidate_master WHERE c_id = ?"
 
 
             ' In VB a String compared with Nothing is treated as "", so a missing or empty c_id
@@ -45,7 +46,8 @@ Partial Public Class voter_list
                 ' never reaches the SQL.
                 If Integer.TryParse(Request.QueryString("c_id"), c_id) Then
                     db_fill_table(dt_list, String.Format(query(1), c_id))
-                    candidate_name = db_exec_scalar(String.Format(query(1), c_id))
+                    comm.Parameters.AddWithValue("c_id", c_id)
+                    candidate_name = db_exec_scalar(query(2))
                 End If
             End If
 

@@ -1,0 +1,2 @@
+<%@ Control Language="vb" Inherits="header_html" %>
+<title>Online Voting</title>
