@@ -53,7 +53,7 @@ Partial Public Class voter_list
 
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -105,7 +105,7 @@ Partial Public Class voter_list
             closeconn()
             Return tmp_int
         Catch ex As Exception
-
+            closeconn()
         End Try
     End Function
 
@@ -118,7 +118,7 @@ Partial Public Class voter_list
             closeconn() ' close connection
             Return tmp_obj ' return it
         Catch ex As Exception
-
+            Throw
         Finally
             ' This also runs after Return; closeconn checks state, so a second call does nothing.
             closeconn() ' close connection
@@ -133,7 +133,7 @@ Partial Public Class voter_list
             ' The connection stays open for dr; the caller must call closeconn when done reading.
             dr = comm.ExecuteReader
         Catch ex As Exception
-
+            closeconn()
         End Try
     End Sub
 
@@ -146,7 +146,7 @@ Partial Public Class voter_list
             ' here.
             da.Fill(dt) ' run the query and store the result in dt
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 #End Region

@@ -30,10 +30,7 @@ Namespace System.Data.OleDb
             Inner = New SqliteCommand(query, conn.Inner)
         End Sub
 
-        Public Property CommandText As String
-            Get
-                Return Inner.CommandText
-            End Get
+        Public WriteOnly Property CommandText As String
             Set(ByVal value As String)
                 Inner.CommandText = value
             End Set
