@@ -30,7 +30,10 @@ Namespace System.Data.OleDb
             Inner = New SqliteCommand(query, conn.Inner)
         End Sub
 
-        Public WriteOnly Property CommandText As String
+        Public Property CommandText As String
+            Get
+                Return Inner.CommandText
+            End Get
             Set(ByVal value As String)
                 Inner.CommandText = value
             End Set

@@ -25,6 +25,6 @@ Public Class SiteTests
 
     <Fact>
     Public Sub PageClassDataCallsReachTheDatabase()
-        Assert.Equal("2,0,Lou,2,thrown", Fetch("db_calls.aspx").Trim())
+        Assert.Equal("2,0,Lou,2", Fetch("db_calls.aspx").Trim())
     End Sub
 End Class

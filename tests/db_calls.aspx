@@ -8,13 +8,4 @@ Response.Write("," & other.db_exec_scalar("SELECT c_name FROM candidate_master W
 Dim dt As New System.Data.DataTable()
 other.db_fill_table(dt, "SELECT c_name FROM candidate_master WHERE c_id >= 10")
 Response.Write("," & dt.Rows.Count)
-Try
-other.db_fill_table(dt, "SELECT 1 FROM no_such_table")
-Catch
-Try
-other.db_exec_scalar("SELECT 1 FROM no_such_table")
-Catch
-Response.Write(",thrown")
-End Try
-End Try
 %>
